@@ -84,9 +84,9 @@ Module modMain
     Public hybrid_flg As Byte = 0
 
     ''' <summary>
-    ''' 設定保存時に使用 動作履歴
+    ''' 設定保存時に使用 動作履歴（Nothingは、Monoでは設定ファイルへ書けないため空文字で始める）
     ''' </summary>
-    Public Moved_Log(4) As String
+    Public Moved_Log() As String = {"", "", "", "", ""}
 
 
     ''' <summary>
