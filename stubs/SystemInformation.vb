@@ -6,7 +6,7 @@ Public Class SystemInformation
 
     Public Class PowerStatusInfo
         Public BatteryChargeStatus As BatteryChargeStatus = BatteryChargeStatus.NoSystemBattery
-        Public BatteryLifePercent As Single = 1
+        Public BatteryLifePercent As Single
     End Class
 
     Public Shared ReadOnly Property PowerStatus As PowerStatusInfo
