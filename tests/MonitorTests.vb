@@ -36,7 +36,7 @@ Public Class MonitorTests
         Dim captions = Answer(DialogResult.OK, DialogResult.OK)
         Form1.Button2.PerformClick()
 
-        Dim p = Process.Start("sleep", "0.5")
+        Dim p = Process.Start("sleep", "1")
         Choose(p)
         Assert.True(Form1.cmbSelectSoft.SelectedIndex >= 0)
         p.WaitForExit()
