@@ -75,4 +75,22 @@ Public Class ActionTests
         Assert.Equal("", Moved_Log(4))
     End Sub
 
+    <Fact>
+    Public Sub Command_line_shutdown_powers_off_with_hybrid_and_logs_it()
+        New_Settings("command_line_on", "from_Command_Prompt_Run_Flg=1", "hybrid_flg=1")
+        INI_Save_Load(False)
+        Dim over1709 As Boolean = get_OS_Version_Over1709_Flg
+        get_OS_Version_Over1709_Flg = True
+        Dim record As String = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(Shutdown_exe_Path)), "Shutdown.txt")
+        File.Delete(record)
+        clsShutdown.PC_Shutdown(True)
+        get_OS_Version_Over1709_Flg = over1709
+        For i = 1 To 100
+            If File.Exists(record) AndAlso File.ReadAllText(record) <> "" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.EndsWith(": /s /t 0 /hybrid", File.ReadAllText(record).Trim)
+        Assert.EndsWith("電源を切る(Shutdown)", Moved_Log(4))
+    End Sub
+
 End Class
