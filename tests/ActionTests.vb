@@ -81,15 +81,11 @@ Public Class ActionTests
         INI_Save_Load(False)
         Dim over1709 As Boolean = get_OS_Version_Over1709_Flg
         get_OS_Version_Over1709_Flg = True
-        Dim record As String = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(Shutdown_exe_Path)), "Shutdown.txt")
-        File.Delete(record)
+        Dim exe_dir As String = Path.GetDirectoryName(Path.GetFullPath(Shutdown_exe_Path))
+        File.Delete(Path.Combine(exe_dir, "Shutdown.txt"))
         clsShutdown.PC_Shutdown(True)
         get_OS_Version_Over1709_Flg = over1709
-        For i = 1 To 100
-            If File.Exists(record) AndAlso File.ReadAllText(record) <> "" Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.EndsWith(": /s /t 0 /hybrid", File.ReadAllText(record).Trim)
+        Assert.EndsWith(": /s /t 0 /hybrid", Script_Output(exe_dir, name:="Shutdown.txt"))
         Assert.EndsWith("電源を切る(Shutdown)", Moved_Log(4))
     End Sub
 

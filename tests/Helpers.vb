@@ -95,11 +95,11 @@ Module Helpers
     End Sub
 
     ''' <summary>
-    ''' Waits up to the given seconds for the file that record.sh writes; returns the arguments it
-    ''' recorded, or Nothing.
+    ''' Waits up to the given seconds for the file in dir that record.sh writes (or for the one
+    ''' named); returns what it recorded, or Nothing.
     ''' </summary>
-    Friend Function Script_Output(ByVal dir As String, Optional ByVal seconds As Integer = 10) As String
-        Dim out As String = Path.Combine(dir, "out")
+    Friend Function Script_Output(ByVal dir As String, Optional ByVal seconds As Integer = 10, Optional ByVal name As String = "out") As String
+        Dim out As String = Path.Combine(dir, name)
         For i = 1 To seconds * 10
             If File.Exists(out) AndAlso File.ReadAllText(out) <> "" Then Return File.ReadAllText(out).Trim
             Threading.Thread.Sleep(100)
