@@ -445,7 +445,7 @@ Public Class Form1
                             If Audio_Flg = False AndAlso Voice_Flg = 1 AndAlso z <= 20 Then clsProcess_Ary.Audio_wav_play() : Audio_Flg = True
                         End If
 
-                        lblNow2.Text = "現在:" & dt.Month.ToString("00") & "月" & dt.Day.ToString("00") & "日　" & dt.Hour.ToString("00") & "時" & dt.Minute.ToString("00") & "分"
+                        dt = Date.Now : lblNow2.Text = "現在:" & dt.Month.ToString("00") & "月" & dt.Day.ToString("00") & "日　" & dt.Hour.ToString("00") & "時" & dt.Minute.ToString("00") & "分"
 
 
                     End If
@@ -601,8 +601,8 @@ Public Class Form1
 
 long_break:
         ' Runs after both a normal end and a cancel, putting the controls back into the idle
-        ' state.
-        Taiki_Conrtol(True)
+        ' state; a window closed during the wait is already disposed and is left alone.
+        If Not Me.IsDisposed Then Taiki_Conrtol(True)
 
     End Sub
 
