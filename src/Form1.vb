@@ -365,7 +365,7 @@ Public Class Form1
                         "処理をしますか？", "タイマーセットしますか？",
                         MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
-                Taiki_Conrtol(False)
+                Taiki_Control(False)
 
                 Dim dt As Date = Date.Now.AddMinutes(Off_Min2)
 
@@ -427,7 +427,7 @@ Public Class Form1
                         "『" & label_str & "』処理をしますか？", "タイマーセットしますか？",
                         MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
-                Taiki_Conrtol(False)
+                Taiki_Control(False)
 
                 Do
 
@@ -488,7 +488,7 @@ Public Class Form1
                         "『" & label_str & "』処理をしますか？", "タイマーセットしますか？",
                         MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
-                Taiki_Conrtol(False)
+                Taiki_Control(False)
                 Label4.Text = "指定ソフトの終了待機中"
                 ' Polled every 500 ms, with cancel checked after each sleep.
                 Do While clsProcess_Ary.Check_processe_running(kansi_prc.Id) = True
@@ -549,7 +549,7 @@ Public Class Form1
                     MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
 
-                Taiki_Conrtol(False)
+                Taiki_Control(False)
 
                 Do
 
@@ -602,7 +602,7 @@ Public Class Form1
 long_break:
         ' Runs after both a normal end and a cancel, putting the controls back into the idle
         ' state; a window closed during the wait is already disposed and is left alone.
-        If Not Me.IsDisposed Then Taiki_Conrtol(True)
+        If Not Me.IsDisposed Then Taiki_Control(True)
 
     End Sub
 
@@ -611,7 +611,7 @@ long_break:
     ''' flg True is the idle state and False the waiting state; Moving_Flg is its inverse. Timer1 is
     ''' stopped during a wait because the wait loops update the labels themselves.
     ''' </summary>
-    Private Sub Taiki_Conrtol(flg As Boolean)
+    Private Sub Taiki_Control(flg As Boolean)
 
         Moving_Flg = Not flg
 
