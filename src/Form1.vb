@@ -472,7 +472,7 @@ Public Class Form1
                 Dim kansi_prc As Process = clsProcess_Ary.Process_Ary_Kanshi(cmbSelectSoft.SelectedIndex)
                 ' The chosen program may have closed since the list was built; the list is rebuilt
                 ' and the user must pick again.
-                If clsProcess_Ary.Check_processe_running(kansi_prc.Id) = False Then
+                If clsProcess_Ary.Check_process_running(kansi_prc.Id) = False Then
                     TabPage2_Enter(Nothing, Nothing)
                     MessageBox.Show("監視対象のソフトはすでに閉じられているか、選択できません。" & Environment.NewLine &
                                     "枠内のコンボボックスから、別のソフトを選択してください。", "ソフトの未選択",
@@ -491,7 +491,7 @@ Public Class Form1
                 Taiki_Control(False)
                 Label4.Text = "指定ソフトの終了待機中"
                 ' Polled every 500 ms, with cancel checked after each sleep.
-                Do While clsProcess_Ary.Check_processe_running(kansi_prc.Id) = True
+                Do While clsProcess_Ary.Check_process_running(kansi_prc.Id) = True
                     Thread.Sleep(500) : Application.DoEvents()
                     If Cancel_Flg = True Then
                         GoTo long_break

@@ -42,7 +42,7 @@ Public Class clsProcess_Ary
     ''' <summary>
     ''' 指定IDのプロセスが動作中ならTrue
     ''' </summary>
-    Public Shared Function Check_processe_running(ByVal id As Integer) As Boolean
+    Public Shared Function Check_process_running(ByVal id As Integer) As Boolean
         Try
             Return Not Process.GetProcessById(id).HasExited
         Catch ex As Exception
