@@ -229,31 +229,31 @@ Module modMain
     ''' IniFileおよびアプリケーションの設定より取得できる値が取得時の設定値より範囲外の時デフォルト値を返す
     ''' </summary>
     ''' <param name="CheckValue">チェックする値</param>
-    ''' <param name="Renge_Object">範囲指定のオブジェクト</param>
-    ''' <param name="Defalt_Value">デフォルト値</param>
+    ''' <param name="Range_Object">範囲指定のオブジェクト</param>
+    ''' <param name="Default_Value">デフォルト値</param>
     ''' <remarks>Items、Minimum、Maximumのいずれかのプロパティを持つオブジェクトを指定</remarks>
-    Public Sub Value_Overflow_Range_Check_Set(ByRef CheckValue As Integer, ByVal Renge_Object As Object, ByVal Defalt_Value As Integer)
+    Public Sub Value_Overflow_Range_Check_Set(ByRef CheckValue As Integer, ByVal Range_Object As Object, ByVal Default_Value As Integer)
         Try
-            If (Renge_Object IsNot Nothing) Then
+            If (Range_Object IsNot Nothing) Then
                 ' The control is matched by type name and its members are late-bound. A ComboBox
                 ' is checked against its item count, and anything else must expose Minimum,
                 ' Maximum and Value.
-                If (Renge_Object.GetType().Name.ToLower.IndexOf("combobox") >= 0) Then
-                    If (CheckValue > Renge_Object.Items.Count - 1) Then
-                        CheckValue = Defalt_Value
+                If (Range_Object.GetType().Name.ToLower.IndexOf("combobox") >= 0) Then
+                    If (CheckValue > Range_Object.Items.Count - 1) Then
+                        CheckValue = Default_Value
                     End If
                 Else
-                    If (CheckValue < Renge_Object.Minimum OrElse CheckValue > Renge_Object.Maximum) Then
-                        CheckValue = Defalt_Value
+                    If (CheckValue < Range_Object.Minimum OrElse CheckValue > Range_Object.Maximum) Then
+                        CheckValue = Default_Value
                     End If
                     ' The value, corrected if it was out of range, is also written back to the
                     ' control.
-                    Renge_Object.Value = CheckValue
+                    Range_Object.Value = CheckValue
                 End If
             End If
         Catch ex As Exception
             ' A missing member or a failed assignment also falls back to the default.
-            CheckValue = Defalt_Value
+            CheckValue = Default_Value
         End Try
     End Sub
 
