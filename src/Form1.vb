@@ -125,8 +125,6 @@ Public Class Form1
 
         End If
 
-        bcs = Nothing
-
         ' A saved path to a file that no longer exists is dropped.
         If File.Exists(optOpenFileName) Then
 
@@ -222,7 +220,7 @@ Public Class Form1
 
         Me.lblYotei.Text = "※タイマー発動予定時刻：" & mdt.Month.ToString("00") & "月" & mdt.Day.ToString("00") & "日　" & mdt.Hour.ToString("00") & "時" & mdt.Minute.ToString("00") & "分"
 
-        Dim dt3 As Date = (Me.numZi.Value.ToString("00") & ":" & Me.numFun.Value.ToString("00") & ":00")
+        Dim dt3 As Date
 
         Dim w As String = dt.Year.ToString("0000") & "/" & dt.Month.ToString("00") & "/"
         Dim nextDay As Date = dt.AddDays(1)
@@ -297,7 +295,6 @@ Public Class Form1
             clsProcess_Ary.log_txt_pro_str = ""
 
             clsProcess_Ary.Send_Keys_Ary = New List(Of System.Windows.Forms.Keys)
-            clsProcess_Ary.Send_Keys_Ary.Clear()
             For Each i As ComboBox In cmb_ary
                 If i.SelectedIndex >= 0 AndAlso i.SelectedItem.ToString <> "" Then
 
@@ -317,8 +314,7 @@ Public Class Form1
                             enumList.AddRange([Enum].GetNames(GetType(System.Windows.Forms.Keys)))
                             Dim ValueList As New List(Of Keys)
                             ValueList.AddRange(CType([Enum].GetValues(GetType(System.Windows.Forms.Keys)), Keys()))
-                            Dim z As Integer = enumList.Count
-                            For w As Integer = 0 To z
+                            For w As Integer = 0 To enumList.Count
                                 If enumList(w) = i.SelectedItem.ToString Then
                                     clsProcess_Ary.Send_Keys_Ary.Add(ValueList(w))
                                     clsProcess_Ary.log_txt_pro_str = clsProcess_Ary.log_txt_pro_str & i.SelectedItem.ToString & " "
@@ -399,7 +395,7 @@ Public Class Form1
 
             Case 1
                 Dim dt As Date = Date.Now
-                Dim dt3 As Date = (Me.numZi.Value.ToString("00") & ":" & Me.numFun.Value.ToString("00") & ":00")
+                Dim dt3 As Date
 
                 Dim w As String = dt.Year.ToString("0000") & "/" & dt.Month.ToString("00") & "/"
                 Dim nextDay As Date = dt.AddDays(1)
@@ -572,8 +568,6 @@ Public Class Form1
                     Me.lblBatt.Text = "※現在のバッテリー残量：" & percent.ToString() & "%"
 
                     Me.Label4.Text = "バッテリー残量 " & percent & "% =>" & Me.numBatt.Value.ToString & "%" & Environment.NewLine & "まで待機中"
-
-                    percent = 0
 
                     Thread.Sleep(50) : Application.DoEvents()
 
@@ -776,12 +770,10 @@ long_break:
         If Me.IsHandleCreated = False Then Exit Sub
         If form_Open_Flg = True Then Exit Sub
         ' Written at once under the combo's name, the same key Form1_Load reads back.
-        Dim cmb_name As String = sender.Name
         Dim cmb As ComboBox = sender
         If cmb.SelectedItem IsNot Nothing Then
-            PutIni("Data", cmb_name, cmb.SelectedItem.ToString, ini_FileName)
+            PutIni("Data", cmb.Name, cmb.SelectedItem.ToString, ini_FileName)
         End If
-        cmb = Nothing
     End Sub
 
     Private Sub cmbList_for_SendMessage_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbList_for_SendMessage.SelectedIndexChanged

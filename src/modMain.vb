@@ -263,7 +263,6 @@ Module modMain
     Public Sub txtMoved_Log_Set()
         With Form1
             Dim sb = New System.Text.StringBuilder
-            sb.Clear()
             For i = 0 To 4
                 ' Empty entries are skipped, and each kept entry ends with a line break.
                 sb.Append(If(Moved_Log(i) <> "", Moved_Log(i) & Environment.NewLine, ""))
