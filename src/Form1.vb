@@ -497,24 +497,24 @@ Public Class Form1
 
                 If Closed_Time_Span > 0 Then
                     Label4.Text = "指定ソフト終了後の待機中"
-                    Dim AA As New System.Diagnostics.Stopwatch
-                    AA.Start()
+                    Dim stopwatch As New System.Diagnostics.Stopwatch
+                    stopwatch.Start()
                     Do
                         Application.DoEvents() : Thread.Sleep(10)
                         If Cancel_Flg = True Then GoTo long_break
-                    Loop While AA.ElapsedMilliseconds \ 1000 < Closed_Time_Span
-                    AA.Stop() : AA = Nothing
+                    Loop While stopwatch.ElapsedMilliseconds \ 1000 < Closed_Time_Span
+                    stopwatch.Stop() : stopwatch = Nothing
                 End If
                 If Audio_Flg = False AndAlso Voice_Flg = 1 Then
                     '終わった合図をきかせてるだけ
                     clsProcess_Ary.Audio_wav_play()
-                    Dim AA As New System.Diagnostics.Stopwatch
-                    AA.Start()
+                    Dim stopwatch As New System.Diagnostics.Stopwatch
+                    stopwatch.Start()
                     Do
                         Application.DoEvents() : Thread.Sleep(10)
                         If Cancel_Flg = True Then GoTo long_break
-                    Loop While AA.ElapsedMilliseconds < 7000
-                    AA.Stop() : AA = Nothing : Audio_Flg = True
+                    Loop While stopwatch.ElapsedMilliseconds < 7000
+                    stopwatch.Stop() : stopwatch = Nothing : Audio_Flg = True
                 End If
             Case 3
 
@@ -578,13 +578,13 @@ Public Class Form1
                 If Audio_Flg = False AndAlso Voice_Flg = 1 Then
                     '終わった合図をきかせてるだけ
                     clsProcess_Ary.Audio_wav_play()
-                    Dim AA As New System.Diagnostics.Stopwatch
-                    AA.Start()
+                    Dim stopwatch As New System.Diagnostics.Stopwatch
+                    stopwatch.Start()
                     Do
                         Application.DoEvents() : Thread.Sleep(50)
                         If Cancel_Flg = True Then GoTo long_break
-                    Loop While AA.ElapsedMilliseconds < 7000
-                    AA.Stop() : AA = Nothing : Audio_Flg = True
+                    Loop While stopwatch.ElapsedMilliseconds < 7000
+                    stopwatch.Stop() : stopwatch = Nothing : Audio_Flg = True
                 End If
 
         End Select
