@@ -120,7 +120,6 @@ Module modMain
     End Sub
 
     Public Function GetIni(ByVal ApName As String, ByVal KeyName As String, ByVal Defaults As String, ByVal Filename As String) As String
-        Dim RC As String
         Try
             'ディレクトリの存在を確認 (存在しないのにProfile関数をコールするとアプリケーションがハングアップする
             If (System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(Filename)) = False Or ApName.Length > max_ini_length Or KeyName.Length > max_ini_length Or Defaults.Length > max_ini_length Or Filename.Length > max_ini_length) Then
@@ -138,8 +137,7 @@ Module modMain
             ' If the stored value is empty, the NUL is at index 0. That fails this test, so an
             ' empty entry returns Defaults rather than "".
             If RetBuf.IndexOf(Convert.ToChar(0)) > 0 Then
-                RC = RetBuf.Substring(0, RetBuf.IndexOf(Convert.ToChar(0)))
-                Return RC
+                Return RetBuf.Substring(0, RetBuf.IndexOf(Convert.ToChar(0)))
             End If
         Catch ex As Exception
         End Try
